@@ -1,0 +1,216 @@
+Imports System.Drawing.Imaging
+Imports System.IO
+
+Public Class frmMain
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Startup()
+    End Sub
+
+    Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
+        Call New frmRawType(Nothing).ShowDialog()
+    End Sub
+
+    Private Sub OpenPaletteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenPaletteToolStripMenuItem.Click
+        Dim openDialog As New OpenFileDialog
+
+        openDialog.Filter = "Landscape Palette Files (pal0-*.dat)|pal0-*.dat|" & _
+        "Background Palette Files (backpal*.dat, fepal*.dat)|backpal*.dat;fepal*.dat|" & _
+        "All Palette Files (*.dat)|*.dat"
+
+        If openDialog.ShowDialog = DialogResult.OK Then
+            LoadPalette(openDialog.FileName)
+            ' Repaint so the loaded palette shows on the current image at once.
+            PaintRAW()
+        End If
+    End Sub
+
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        Dim openDialog As New OpenFileDialog
+
+        ' PopulousDir is joined without a separator, so it must end in a backslash to reach its
+        ' data folder.
+        openDialog.InitialDirectory = PopulousDir & "data"
+
+        'File filters for all raw types
+        openDialog.Filter = "Spell & Hut Effects Palette Files (AL0*.dat)|AL0*.dat|" & _
+        "Landscape Palette Files (BIGF*.dat)|BIGF0*.dat|" & _
+        "Building Texture Files (BL320*.dat)|BL320*.dat|" & _
+        "Cliff Palette Files (CLIFF0*.dat)|CLIFF0*.dat|" & _
+        "Landscape Texture Files (DISP0*.dat)|DISP0*.dat|" & _
+        "Land Shading Palette Files (FADE0*.dat)|FADE0*.dat;FEFADE0*.dat|" & _
+        "Ghost Files (GHOST0*.dat)|GHOST0*.dat|" & _
+        "Loading Image Files (LOADLOG*.dat)|LOADLOG*.dat|" & _
+        "Moonbak Image Files (MOONBAK*.dat)|MOONBAK*.dat|" & _
+        "PRT Palette Files (PRT*.dat)|PRT*.dat|" & _
+        "Sky Texture Files (SKY0*.dat)|SKY0*.dat|" & _
+        "Water Displacement Texture Files (WATDISP*.dat)|WATDISP*.dat|" & _
+        "Plscv Palette Files (PLSCV0*.dat)|PLSCV0*.dat|" & _
+        "Plsft Palette Files (PLSFT0*.dat)|PLSFT0*.dat|" & _
+        "Plsnoise Palette Files (PLSNOISE*.dat)|PLSNOISE*.dat|" & _
+        "Background Image Files (BACKPIC*.dat, GLOBEBAK*.dat, ISL_BACK*.dat, WLD_BACK*.dat, PLSBACKG*.dat, FEBACKG*.dat)|BACKPIC*.dat;GLOBEBAK*.dat;ISL_BACK*.dat;WLD_BACK*.dat;PLSBACKG*.dat;FEBACKG*.dat|" & _
+        "All Populous Files (*.dat)|*.dat"
+
+        If openDialog.ShowDialog = DialogResult.OK Then
+            Call New frmRawType(openDialog.FileName).ShowDialog()
+        End If
+    End Sub
+
+
+    Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click, SaveAsToolStripMenuItem.Click
+        Dim saveDialog As New SaveFileDialog
+
+        'If raw wasn't already loaded or the 'Save as menu has been selected then ask where to save
+        If sender.Equals(SaveAsToolStripMenuItem) Or CurrentFile = Nothing Then
+
+            saveDialog.InitialDirectory = PopulousDir
+
+            'file filters for the save dialog
+            saveDialog.Filter = "Spell & Hut Effects Palette Files (AL0*.dat)|AL0*.dat|" & _
+            "Landscape Palette Files (BIGF*.dat)|BIGF0*.dat|" & _
+            "Building Texture Files (BL320*.dat)|BL320*.dat|" & _
+            "Cliff Palette Files (CLIFF0*.dat)|CLIFF0*.dat|" & _
+            "Landscape Texture Files (DISP0*.dat)|DISP0*.dat|" & _
+            "Land Shading Palette Files (FADE0*.dat)|FADE0*.dat;FEFADE0*.dat|" & _
+            "Ghost Files (GHOST0*.dat)|GHOST0*.dat|" & _
+            "Loading Image Files (LOADLOG*.dat)|LOADLOG*.dat|" & _
+            "Moonbak Image Files (MOONBAK*.dat)|MOONBAK*.dat|" & _
+            "PRT Palette Files (PRT*.dat)|PRT*.dat|" & _
+            "Sky Texture Files (SKY0*.dat)|SKY0*.dat|" & _
+            "Water Displacement Texture Files (WATDISP*.dat)|WATDISP*.dat|" & _
+            "Plscv Palette Files (PLSCV0*.dat)|PLSCV0*.dat|" & _
+            "Plsft Palette Files (PLSFT0*.dat)|PLSFT0*.dat|" & _
+            "Plsnoise Palette Files (PLSNOISE*.dat)|PLSNOISE*.dat|" & _
+            "Background Image Files (BACKPIC*.dat, GLOBEBAK*.dat, ISL_BACK*.dat, WLD_BACK*.dat, PLSBACKG*.dat, FEBACKG*.dat)|BACKPIC*.dat;GLOBEBAK*.dat;ISL_BACK*.dat;WLD_BACK*.dat;PLSBACKG*.dat;FEBACKG*.dat|" & _
+            "All Populous Files (*.dat)|*.dat"
+
+            If CurrentFile = Nothing Then
+                ' The dialog's FileName starts empty, so appending leaves just the suggested name.
+                saveDialog.FileName &= "Untitled Raw File"
+            Else
+                saveDialog.FileName = CurrentFile
+            End If
+
+            If saveDialog.ShowDialog() = DialogResult.OK Then
+                ' CurrentFile and the title change only after OK, so a cancelled Save As keeps the
+                ' previous target.
+                CurrentFile = saveDialog.FileName
+                Me.Text = FormTitle & " - """ & FileTitle(CurrentFile) & """"
+            Else
+                ' Cancelling skips SaveRaw entirely, so nothing is written.
+                Exit Sub
+            End If
+        End If
+
+        SaveRaw(CurrentFile)
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        Windows.Forms.Application.Exit()
+    End Sub
+
+    Private Sub ExportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click
+        Dim saveDialog As New SaveFileDialog
+
+        saveDialog.Filter = "256 Colour Bitmap (*.bmp)|*.bmp"
+
+        If saveDialog.ShowDialog = DialogResult.OK Then SaveBitmap(saveDialog.FileName)
+    End Sub
+
+    Private Sub ImportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportToolStripMenuItem.Click
+        Dim openDialog As New OpenFileDialog
+
+        openDialog.Filter = "256 Colour Bitmap (*.bmp)|*.bmp"
+
+        If openDialog.ShowDialog = DialogResult.OK Then LoadBitmap(openDialog.FileName)
+    End Sub
+
+    Private Sub ApplyGraystylePaletteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyGraystylePaletteToolStripMenuItem.Click
+        For i As Integer = 0 To 255
+            ' Index i becomes the grey (i, i, i), so 0 is black, 255 is white and 128 is mid grey.
+            ' The loop stays within 0 to 255, so CByte never overflows.
+            Palette(i).Red = CByte(i)
+            Palette(i).Green = CByte(i)
+            Palette(i).Blue = CByte(i)
+        Next
+        PaintRAW()
+    End Sub
+
+
+    Private Sub CentreToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CentreToolStripMenuItem.Click
+        ' CheckOnClick has already ticked the clicked item. Clearing the other two keeps the
+        ' layout items behaving as a single choice.
+        pnlImage.BackgroundImageLayout = ImageLayout.Center
+        StrechToolStripMenuItem.Checked = False
+        ZoomToolStripMenuItem.Checked = False
+    End Sub
+
+    Private Sub StrechToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StrechToolStripMenuItem.Click
+        pnlImage.BackgroundImageLayout = ImageLayout.Stretch
+        CentreToolStripMenuItem.Checked = False
+        ZoomToolStripMenuItem.Checked = False
+    End Sub
+
+    Private Sub ZoomToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ZoomToolStripMenuItem.Click
+        pnlImage.BackgroundImageLayout = ImageLayout.Zoom
+        StrechToolStripMenuItem.Checked = False
+        CentreToolStripMenuItem.Checked = False
+    End Sub
+
+    Private Sub ShowStatusbarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowStatusbarToolStripMenuItem.Click
+        ' CheckOnClick toggles Checked before Click runs, so this reads the new state.
+        StatusStrip.Visible = ShowStatusbarToolStripMenuItem.Checked
+    End Sub
+
+
+    Private Sub HelpFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpFileToolStripMenuItem.Click
+        Dim helpfile As String = My.Application.Info.DirectoryPath & "\help.chm"
+
+        ' Checking first gives a clear message rather than a failed process start.
+        If My.Computer.FileSystem.FileExists(helpfile) Then
+            Dim myprocess As New Process
+
+            With myprocess.StartInfo
+                ' Starting a .chm path relies on the shell's file association to pick the viewer.
+                .FileName = helpfile
+                .WindowStyle = ProcessWindowStyle.Normal
+            End With
+
+            myprocess.Start()
+        Else
+            MsgBox("Could not find '" & helpfile & "'.", MsgBoxStyle.Exclamation)
+        End If
+    End Sub
+
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
+        frmAbout.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Renders the raw into a new 32-bit bitmap and hands it to the panel. Image must hold at least
+    ''' ImgType.Width * ImgType.Height bytes, and Palette must cover indices 0 to 255.
+    ''' </summary>
+    Sub PaintRAW()
+        ' Draw the raw in the image control
+
+        ' Setup
+        Dim bmp As New Bitmap(ImgType.Width, ImgType.Height, PixelFormat.Format32bppArgb)
+        Dim x As Integer
+        Dim y As Integer
+        Dim col As Byte
+
+        ' Draw the image
+        For x = 0 To bmp.Height - 1
+            For y = 0 To bmp.Width - 1
+                ' Row-major index. With a width of 256, row 2, column 5 reads byte 2 * 256 + 5 =
+                ' 517.
+                col = Image(x * bmp.Width + y)
+                ' SetPixel takes column then row, which is why y comes first here.
+                bmp.SetPixel(y, x, Color.FromArgb(Palette(col).Red, Palette(col).Green, Palette(col).Blue))
+            Next
+        Next
+
+        'Paint
+        pnlImage.BackgroundImage = bmp
+
+    End Sub
+End Class
