@@ -210,6 +210,8 @@ Module modRaw
     ' Creates a new raw
     Public Sub NewRaw(ByVal width As Integer, ByVal height As Integer, ByVal rawty As RawFile)
         ImgType = rawty
+        ImgType.Width = width
+        ImgType.Height = height
         ' A new image is all zeros, so every pixel uses palette entry 0.
         ReDim Image((width * height) - 1)
         CurrentFile = Nothing
@@ -221,6 +223,8 @@ Module modRaw
     Public Function LoadRaw(ByVal Filename As String, ByVal width As Integer, ByVal height As Integer, ByVal rawty As RawFile) As Boolean
         Try
             ImgType = rawty
+            ImgType.Width = width
+            ImgType.Height = height
             ReDim Image((width * height) - 1)
             ' ReadAllBytes replaces the array, so the image length follows the file size, not
             ' width * height.

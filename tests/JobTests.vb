@@ -40,6 +40,16 @@ Public Class JobTests
         Return Main.pnlImage.BackgroundImage
     End Function
 
+    Private Shared Function Custom(ByVal width As String, ByVal height As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim dialog As frmRawType = f
+                   dialog.rdoCustom.Checked = True
+                   dialog.txtCWidth.Text = width
+                   dialog.txtCHeight.Text = height
+                   dialog.btnOK.PerformClick()
+               End Sub
+    End Function
+
     <Fact>
     Sub StartShowsBlankUntitledImage()
         Assert.EndsWith("""Untitled Raw File""", Main.Text)
@@ -67,6 +77,13 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub NewRawOfCustomSizeShowsThatSize()
+        Answer(Sub() Main.NewToolStripMenuItem.PerformClick(), Custom("100", "50"))
+        Assert.Empty(Shown.GetRange(1, Shown.Count - 1))
+        Assert.Equal(New Size(100, 50), Shows.Size)
+    End Sub
+
+    <Fact>
     Sub OpenPaletteRepaintsImageThroughIt()
         Dim bytes(1023) As Byte
         bytes(4) = 40 : bytes(5) = 50 : bytes(6) = 60 : bytes(7) = 99
@@ -88,6 +105,14 @@ Public Class JobTests
         Assert.Equal(Pattern(128 * 64), modRaw.Image)
         Assert.Equal(New Size(128, 64), Shows.Size)
         Assert.EndsWith("CLIFF0-0.dat""", Main.Text)
+    End Sub
+
+    <Fact>
+    Sub OpenRawOfNoListedSizeWithFittingCustomSize()
+        Dim file As String = WriteFile("odd.dat", Pattern(100 * 50))
+        Answer(Sub() Main.OpenToolStripMenuItem.PerformClick(), FileName(file), Custom("100", "50"))
+        Assert.Equal(2, Shown.Count)
+        Assert.Equal(New Size(100, 50), Shows.Size)
     End Sub
 
     <Fact>
