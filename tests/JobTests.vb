@@ -244,6 +244,12 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub HelpFileStandsBesideProgram()
+        Dim help As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "help.chm")
+        Assert.Equal("ITSF", System.Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(help), 0, 4))
+    End Sub
+
+    <Fact>
     Sub AboutShowsNameAndVersion()
         Dim lines() As String = Nothing
         Answer(Sub() Main.AboutToolStripMenuItem.PerformClick(), Sub(f)
