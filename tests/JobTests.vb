@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports System.Drawing.Imaging
+Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -81,6 +82,24 @@ Public Class JobTests
         Answer(Sub() Main.NewToolStripMenuItem.PerformClick(), Custom("100", "50"))
         Assert.Empty(Shown.GetRange(1, Shown.Count - 1))
         Assert.Equal(New Size(100, 50), Shows.Size)
+    End Sub
+
+    <Fact>
+    Sub CustomSizeBoxesTakeDigitsOnlyAndEmptyBecomesZero()
+        Dim dialog As New frmRawType(Nothing)
+        dialog.Show()
+        dialog.rdoCustom.Checked = True
+        Dim refused = Function(key As Char)
+                          Dim e As New KeyPressEventArgs(key)
+                          GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog.txtCWidth, {e})
+                          Return e.Handled
+                      End Function
+        Assert.Equal({False, True, False}, {refused("7"c), refused("x"c), refused(ChrW(Keys.Back))})
+        dialog.txtCWidth.Focus()
+        dialog.txtCWidth.Text = ""
+        dialog.txtCHeight.Focus()
+        Assert.Equal("0", dialog.txtCWidth.Text)
+        dialog.Close()
     End Sub
 
     <Fact>
