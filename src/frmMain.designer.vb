@@ -84,7 +84,7 @@ Partial Class frmMain
         Me.OpenPaletteToolStripMenuItem.Image = CType(resources.GetObject("OpenPaletteToolStripMenuItem.Image"), System.Drawing.Image)
         Me.OpenPaletteToolStripMenuItem.ImageTransparentColor = System.Drawing.Color.Black
         Me.OpenPaletteToolStripMenuItem.Name = "OpenPaletteToolStripMenuItem"
-        Me.OpenPaletteToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
+        Me.OpenPaletteToolStripMenuItem.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
         Me.OpenPaletteToolStripMenuItem.Size = New System.Drawing.Size(188, 22)
         Me.OpenPaletteToolStripMenuItem.Text = "&Open Palette"
         '

@@ -129,7 +129,9 @@ Public Class JobTests
     <Fact>
     Sub OpenRawOfNoListedSizeWithFittingCustomSize()
         Dim file As String = WriteFile("odd.dat", Pattern(100 * 50))
-        Answer(Sub() Main.OpenToolStripMenuItem.PerformClick(), FileName(file), Custom("100", "50"))
+        ' Through its shortcut, Ctrl+O.
+        Dim key As Message = Message.Create(Main.Handle, &H100, IntPtr.Zero, IntPtr.Zero)
+        Answer(Sub() GetType(Form).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, {key, Keys.Control Or Keys.O}), FileName(file), Custom("100", "50"))
         Assert.Equal(2, Shown.Count)
         Assert.Equal(New Size(100, 50), Shows.Size)
     End Sub
