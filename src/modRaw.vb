@@ -103,7 +103,10 @@ Module modRaw
             ' FileGet positions are 1-based, so position 11 is byte offset 10, the pixel data
             ' offset. An 8-bit BMP with a full palette has 14 + 40 + 256 * 4 = 1078 (&H436) there.
             FileGet(1, ident, 11)
-            If ident <> &H436 Then Result = MsgBox("Please import a 256 colour bitmap!", MsgBoxStyle.Exclamation)
+            If ident <> &H436 Then
+                Result = MsgBox("Please import a 256 colour bitmap!", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
             ' Positions 19 and 23 are the 32-bit width and height fields of the info header.
             FileGet(1, width, 19)
             FileGet(1, height, 23)

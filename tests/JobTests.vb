@@ -233,8 +233,10 @@ Public Class JobTests
         Using bmp As New Bitmap(128, 64, PixelFormat.Format24bppRgb)
             bmp.Save(deep, ImageFormat.Bmp)
         End Using
+        modRaw.Image(0) = 5
         Answer(Sub() Main.ImportToolStripMenuItem.PerformClick(), FileName(deep), Press("OK"))
         Assert.Contains("256 colour bitmap", Shown(1))
+        Assert.Equal(5, modRaw.Image(0))
     End Sub
 
     <Fact>
