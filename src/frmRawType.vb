@@ -100,7 +100,7 @@ Public Class frmRawType
     Private Sub txtSize_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCWidth.KeyPress, txtCHeight.KeyPress
         If Char.IsNumber(e.KeyChar) = False Then
             ' Backspace has to pass through, or digits could not be deleted.
-            If e.KeyChar = ChrW(Keys.Back) Or e.KeyChar = ChrW(Keys.Space) Then
+            If e.KeyChar = ChrW(Keys.Back) Then
                 e.Handled = False
             Else
                 e.Handled = True

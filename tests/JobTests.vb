@@ -94,7 +94,7 @@ Public Class JobTests
                           GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog.txtCWidth, {e})
                           Return e.Handled
                       End Function
-        Assert.Equal({False, True, False}, {refused("7"c), refused("x"c), refused(ChrW(Keys.Back))})
+        Assert.Equal({False, True, True, False}, {refused("7"c), refused("x"c), refused(" "c), refused(ChrW(Keys.Back))})
         dialog.txtCWidth.Focus()
         dialog.txtCWidth.Text = ""
         dialog.txtCHeight.Focus()
