@@ -154,9 +154,10 @@ Public Class frmRawType
                     Dim pWidth As Integer
                     Dim pHeight As Integer
 
+                    ' With no type listed the predefined boxes are empty, and Val makes them 0.
                     If rdoPredefined.Checked = True Then
-                        pWidth = CInt(txtPWidth.Text)
-                        pHeight = CInt(txtPHeight.Text)
+                        pWidth = Val(txtPWidth.Text)
+                        pHeight = Val(txtPHeight.Text)
                     Else
                         pWidth = CInt(txtCWidth.Text)
                         pHeight = CInt(txtCHeight.Text)

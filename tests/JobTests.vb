@@ -138,9 +138,11 @@ Public Class JobTests
 
     <Fact>
     Sub OpenRawRefusesWrongSizeAndMissingFile()
-        Dim file As String = WriteFile("CLIFF0-1.dat", Pattern(128 * 64))
+        Dim file As String = WriteFile("odd.dat", Pattern(100 * 50))
         Dim dialog As New frmRawType(file)
         dialog.Show()
+        Answer(Sub() dialog.btnOK.PerformClick(), Press("OK"))
+        Assert.Contains("incorrect size", Shown(0))
         dialog.rdoCustom.Checked = True
         dialog.txtCWidth.Text = "64"
         dialog.txtCHeight.Text = "64"
