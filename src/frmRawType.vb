@@ -145,6 +145,12 @@ Public Class frmRawType
                     pHeight = CInt(txtCHeight.Text)
                 End If
 
+                ' A bitmap needs at least one pixel, so the dialog stays open for other dimensions.
+                If pWidth < 1 Or pHeight < 1 Then
+                    MsgBox("Please give a width and height above 0!", MsgBoxStyle.Exclamation)
+                    Exit Sub
+                End If
+
                 NewRaw(pWidth, pHeight, RawTy)
 
                 Me.Close()

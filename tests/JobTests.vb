@@ -79,6 +79,12 @@ Public Class JobTests
 
     <Fact>
     Sub NewRawOfCustomSizeShowsThatSize()
+        Answer(Sub() Main.NewToolStripMenuItem.PerformClick(), Sub(f)
+                                                                   Custom("0", "50")(f)
+                                                                   Press("Cancel")(f)
+                                                               End Sub, Press("OK"))
+        Assert.Contains("above 0", Shown(1))
+        Assert.Equal(New Size(256, 256), Shows.Size)
         Answer(Sub() Main.NewToolStripMenuItem.PerformClick(), Custom("100", "50"))
         Assert.Empty(Shown.GetRange(1, Shown.Count - 1))
         Assert.Equal(New Size(100, 50), Shows.Size)
