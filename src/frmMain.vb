@@ -210,6 +210,7 @@ Public Class frmMain
         Next
 
         'Paint
+        If pnlImage.BackgroundImage IsNot Nothing Then pnlImage.BackgroundImage.Dispose()
         pnlImage.BackgroundImage = bmp
 
     End Sub
