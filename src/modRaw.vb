@@ -167,6 +167,8 @@ Module modRaw
         Try
             ' Same row padding as when loading, e.g. width 130 gives 2 bytes.
             imgcount = (4 - ImgType.Width Mod 4) Mod 4
+            ' Binary mode keeps what lies past the end of an older, longer file.
+            IO.File.Delete(Filename)
             FileOpen(1, Filename, OpenMode.Binary)
             FilePut(1, CByte(66))
             FilePut(1, CByte(77))
