@@ -172,8 +172,8 @@ Module modRaw
             FileOpen(1, Filename, OpenMode.Binary)
             FilePut(1, CByte(66))
             FilePut(1, CByte(77))
-            FilePut(1, CByte(34))
-            FilePut(1, CByte(210))
+            ' The file size: headers and palette, then the padded rows.
+            FilePut(1, &H436 + (ImgType.Width + imgcount) * ImgType.Height)
             FilePut(1, CShort(&H436), 11)
             ' Info header size 40, then 1 plane and 8 bits per pixel at positions 27 and 29.
             FilePut(1, CByte(40), 15)
