@@ -13,9 +13,7 @@ Public Class frmMain
     Private Sub OpenPaletteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenPaletteToolStripMenuItem.Click
         Dim openDialog As New OpenFileDialog
 
-        openDialog.Filter = "Landscape Palette Files (pal0-*.dat)|pal0-*.dat|" & _
-        "Background Palette Files (backpal*.dat, fepal*.dat)|backpal*.dat;fepal*.dat|" & _
-        "All Palette Files (*.dat)|*.dat"
+        openDialog.Filter = FILTER_PALETTE
 
         If openDialog.ShowDialog = DialogResult.OK Then
             LoadPalette(openDialog.FileName)
@@ -32,23 +30,7 @@ Public Class frmMain
         openDialog.InitialDirectory = PopulousDir & "data"
 
         'File filters for all raw types
-        openDialog.Filter = "Spell & Hut Effects Palette Files (AL0*.dat)|AL0*.dat|" & _
-        "Landscape Palette Files (BIGF*.dat)|BIGF0*.dat|" & _
-        "Building Texture Files (BL320*.dat)|BL320*.dat|" & _
-        "Cliff Palette Files (CLIFF0*.dat)|CLIFF0*.dat|" & _
-        "Landscape Texture Files (DISP0*.dat)|DISP0*.dat|" & _
-        "Land Shading Palette Files (FADE0*.dat)|FADE0*.dat;FEFADE0*.dat|" & _
-        "Ghost Files (GHOST0*.dat)|GHOST0*.dat|" & _
-        "Loading Image Files (LOADLOG*.dat)|LOADLOG*.dat|" & _
-        "Moonbak Image Files (MOONBAK*.dat)|MOONBAK*.dat|" & _
-        "PRT Palette Files (PRT*.dat)|PRT*.dat|" & _
-        "Sky Texture Files (SKY0*.dat)|SKY0*.dat|" & _
-        "Water Displacement Texture Files (WATDISP*.dat)|WATDISP*.dat|" & _
-        "Plscv Palette Files (PLSCV0*.dat)|PLSCV0*.dat|" & _
-        "Plsft Palette Files (PLSFT0*.dat)|PLSFT0*.dat|" & _
-        "Plsnoise Palette Files (PLSNOISE*.dat)|PLSNOISE*.dat|" & _
-        "Background Image Files (BACKPIC*.dat, GLOBEBAK*.dat, ISL_BACK*.dat, WLD_BACK*.dat, PLSBACKG*.dat, FEBACKG*.dat)|BACKPIC*.dat;GLOBEBAK*.dat;ISL_BACK*.dat;WLD_BACK*.dat;PLSBACKG*.dat;FEBACKG*.dat|" & _
-        "All Populous Files (*.dat)|*.dat"
+        openDialog.Filter = FILTER_RAW
 
         If openDialog.ShowDialog = DialogResult.OK Then
             Call New frmRawType(openDialog.FileName).ShowDialog()
@@ -65,23 +47,7 @@ Public Class frmMain
             saveDialog.InitialDirectory = PopulousDir
 
             'file filters for the save dialog
-            saveDialog.Filter = "Spell & Hut Effects Palette Files (AL0*.dat)|AL0*.dat|" & _
-            "Landscape Palette Files (BIGF*.dat)|BIGF0*.dat|" & _
-            "Building Texture Files (BL320*.dat)|BL320*.dat|" & _
-            "Cliff Palette Files (CLIFF0*.dat)|CLIFF0*.dat|" & _
-            "Landscape Texture Files (DISP0*.dat)|DISP0*.dat|" & _
-            "Land Shading Palette Files (FADE0*.dat)|FADE0*.dat;FEFADE0*.dat|" & _
-            "Ghost Files (GHOST0*.dat)|GHOST0*.dat|" & _
-            "Loading Image Files (LOADLOG*.dat)|LOADLOG*.dat|" & _
-            "Moonbak Image Files (MOONBAK*.dat)|MOONBAK*.dat|" & _
-            "PRT Palette Files (PRT*.dat)|PRT*.dat|" & _
-            "Sky Texture Files (SKY0*.dat)|SKY0*.dat|" & _
-            "Water Displacement Texture Files (WATDISP*.dat)|WATDISP*.dat|" & _
-            "Plscv Palette Files (PLSCV0*.dat)|PLSCV0*.dat|" & _
-            "Plsft Palette Files (PLSFT0*.dat)|PLSFT0*.dat|" & _
-            "Plsnoise Palette Files (PLSNOISE*.dat)|PLSNOISE*.dat|" & _
-            "Background Image Files (BACKPIC*.dat, GLOBEBAK*.dat, ISL_BACK*.dat, WLD_BACK*.dat, PLSBACKG*.dat, FEBACKG*.dat)|BACKPIC*.dat;GLOBEBAK*.dat;ISL_BACK*.dat;WLD_BACK*.dat;PLSBACKG*.dat;FEBACKG*.dat|" & _
-            "All Populous Files (*.dat)|*.dat"
+            saveDialog.Filter = FILTER_RAW
 
             If CurrentFile = Nothing Then
                 ' The dialog's FileName starts empty, so appending leaves just the suggested name.
@@ -111,7 +77,7 @@ Public Class frmMain
     Private Sub ExportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click
         Dim saveDialog As New SaveFileDialog
 
-        saveDialog.Filter = "256 Colour Bitmap (*.bmp)|*.bmp"
+        saveDialog.Filter = FILTER_BITMAP
 
         If saveDialog.ShowDialog = DialogResult.OK Then SaveBitmap(saveDialog.FileName)
     End Sub
@@ -119,7 +85,7 @@ Public Class frmMain
     Private Sub ImportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportToolStripMenuItem.Click
         Dim openDialog As New OpenFileDialog
 
-        openDialog.Filter = "256 Colour Bitmap (*.bmp)|*.bmp"
+        openDialog.Filter = FILTER_BITMAP
 
         If openDialog.ShowDialog = DialogResult.OK Then LoadBitmap(openDialog.FileName)
     End Sub
