@@ -23,7 +23,7 @@ Public Class frmRawType
 
         ' In VB an empty string also equals Nothing, so "" is treated as a new image.
         If Filename = Nothing Then
-            For i = 0 To 15
+            For i = 0 To RawCount - 1
                 tmpRaw = GetPreRawFromIndex(i)
                 PList.Add(tmpRaw)
                 Me.lstPredefined.Items.Add(GetPreRawFromIndex(i).Info)
@@ -31,7 +31,7 @@ Public Class frmRawType
         Else
             Dim len As Integer = My.Computer.FileSystem.GetFileInfo(Filename).Length
 
-            For i = 0 To 15
+            For i = 0 To RawCount - 1
                 tmpRaw = GetPreRawFromIndex(i)
 
                 ' A type is listed only when its pixel count equals the file's byte count, e.g.
