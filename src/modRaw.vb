@@ -68,7 +68,7 @@ Module modRaw
 
     ' Load a palette file
     Public Sub LoadPalette(ByVal filename As String)
-        Dim PalBub As Byte
+        Dim unused As Byte
         Dim Count As Integer
         Dim Result As MsgBoxResult
         Try
@@ -81,7 +81,7 @@ Module modRaw
                 FileGet(1, Palette(Count).Red)
                 FileGet(1, Palette(Count).Green)
                 FileGet(1, Palette(Count).Blue)
-                FileGet(1, PalBub)
+                FileGet(1, unused)
             Next Count
         Catch ex As Exception
             Result = MsgBox("Error loading the palette file!", MsgBoxStyle.Exclamation)
@@ -95,7 +95,7 @@ Module modRaw
     Public Sub LoadBitmap(ByVal Filename As String)
         Dim ident As Short
         Dim width, height As Integer
-        Dim bubvar1, imgcount As Byte
+        Dim skipped, padding As Byte
         Dim i, j As Integer
         Dim Result As MsgBoxResult
         Try
@@ -119,31 +119,31 @@ Module modRaw
             End If
             ' Reading the byte at position 54 leaves the pointer at the palette, which this loop
             ' skips, so the current palette is kept rather than the bitmap's.
-            FileGet(1, bubvar1, 54)
+            FileGet(1, skipped, 54)
             ' BMP rows are padded to a multiple of 4 bytes. For example, width 130 gives 130 Mod 4
             ' = 2, so 2 padding bytes per row, and width 256 gives 0. The outer Mod 4 keeps an
             ' exact multiple at 0 rather than 4.
-            imgcount = (4 - width Mod 4) Mod 4
+            padding = (4 - width Mod 4) Mod 4
             For i = 0 To 255
-                FileGet(1, bubvar1)
-                FileGet(1, bubvar1)
-                FileGet(1, bubvar1)
-                FileGet(1, bubvar1)
+                FileGet(1, skipped)
+                FileGet(1, skipped)
+                FileGet(1, skipped)
+                FileGet(1, skipped)
             Next i
 
             ' The image takes the bitmap's size even when it differs from the current type, and
             ' ImgType is updated to match after the pixels are read.
             ReDim Image((width * height) - 1)
             ' Reading position 1078 (the last palette byte) leaves the pointer on the first pixel.
-            FileGet(1, bubvar1, &H436)
+            FileGet(1, skipped, &H436)
             ' BMP rows are stored bottom-up, so the first row in the file fills the last image
             ' row.
             For j = height - 1 To 0 Step -1
                 For i = 0 To width - 1
                     FileGet(1, Image(j * width + i))
                 Next i
-                For i = 1 To imgcount
-                    FileGet(1, bubvar1)
+                For i = 1 To padding
+                    FileGet(1, skipped)
                 Next i
             Next j
 
@@ -161,19 +161,19 @@ Module modRaw
 
     ' Save bitmap
     Public Sub SaveBitmap(ByVal Filename As String)
-        Dim bubvar1, imgcount As Byte
+        Dim zero, padding As Byte
         Dim c, i As Integer
         Dim Result As MsgBoxResult
         Try
             ' Same row padding as when loading, e.g. width 130 gives 2 bytes.
-            imgcount = (4 - ImgType.Width Mod 4) Mod 4
+            padding = (4 - ImgType.Width Mod 4) Mod 4
             ' Binary mode keeps what lies past the end of an older, longer file.
             IO.File.Delete(Filename)
             FileOpen(1, Filename, OpenMode.Binary)
             FilePut(1, CByte(66))
             FilePut(1, CByte(77))
             ' The file size: headers and palette, then the padded rows.
-            FilePut(1, &H436 + (ImgType.Width + imgcount) * ImgType.Height)
+            FilePut(1, &H436 + (ImgType.Width + padding) * ImgType.Height)
             FilePut(1, CShort(&H436), 11)
             ' Info header size 40, then 1 plane and 8 bits per pixel at positions 27 and 29.
             FilePut(1, CByte(40), 15)
@@ -182,7 +182,7 @@ Module modRaw
             FilePut(1, CByte(1), 27)
             FilePut(1, CByte(8), 29)
             ' Writing position 54 leaves the pointer at the palette start, offset 54.
-            FilePut(1, bubvar1, 54)
+            FilePut(1, zero, 54)
 
             For c = 0 To 255
                 ' BMP palette entries are blue, green, red, reserved, while palette files are read
@@ -190,18 +190,18 @@ Module modRaw
                 FilePut(1, Palette(c).Blue)
                 FilePut(1, Palette(c).Green)
                 FilePut(1, Palette(c).Red)
-                FilePut(1, bubvar1)
+                FilePut(1, zero)
             Next c
 
             ' This rewrites the last reserved palette byte and positions the pointer at offset
             ' 1078 for pixel data.
-            FilePut(1, bubvar1, &H436)
+            FilePut(1, zero, &H436)
             For c = ImgType.Height - 1 To 0 Step -1
                 For i = 0 To ImgType.Width - 1
                     FilePut(1, Image(c * ImgType.Width + i))
                 Next i
-                For i = 1 To imgcount
-                    FilePut(1, bubvar1)
+                For i = 1 To padding
+                    FilePut(1, zero)
                 Next i
             Next c
         Catch ex As Exception
