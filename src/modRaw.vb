@@ -70,7 +70,6 @@ Module modRaw
     Public Sub LoadPalette(ByVal filename As String)
         Dim unused As Byte
         Dim Count As Integer
-        Dim Result As MsgBoxResult
         Try
             ' File number 1 is used by every routine here, so only one of them can have a file
             ' open at a time.
@@ -84,7 +83,7 @@ Module modRaw
                 FileGet(1, unused)
             Next Count
         Catch ex As Exception
-            Result = MsgBox("Error loading the palette file!", MsgBoxStyle.Exclamation)
+            MsgBox("Error loading the palette file!", MsgBoxStyle.Exclamation)
             Exit Sub
         Finally
             FileClose(1)
@@ -104,7 +103,7 @@ Module modRaw
             ' offset. An 8-bit BMP with a full palette has 14 + 40 + 256 * 4 = 1078 (&H436) there.
             FileGet(1, ident, 11)
             If ident <> &H436 Then
-                Result = MsgBox("Please import a 256 colour bitmap!", MsgBoxStyle.Exclamation)
+                MsgBox("Please import a 256 colour bitmap!", MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
             ' Positions 19 and 23 are the 32-bit width and height fields of the info header.
@@ -152,7 +151,7 @@ Module modRaw
 
             frmMain.PaintRAW()
         Catch ex As Exception
-            Result = MsgBox("Error loading bitmap file!", MsgBoxStyle.Exclamation)
+            MsgBox("Error loading bitmap file!", MsgBoxStyle.Exclamation)
             Exit Sub
         Finally
             FileClose(1)
@@ -163,7 +162,6 @@ Module modRaw
     Public Sub SaveBitmap(ByVal Filename As String)
         Dim zero, padding As Byte
         Dim c, i As Integer
-        Dim Result As MsgBoxResult
         Try
             ' Same row padding as when loading, e.g. width 130 gives 2 bytes.
             padding = (4 - ImgType.Width Mod 4) Mod 4
@@ -205,7 +203,7 @@ Module modRaw
                 Next i
             Next c
         Catch ex As Exception
-            Result = MsgBox(ex.Message)
+            MsgBox(ex.Message)
             Exit Sub
         Finally
             FileClose(1)
@@ -239,9 +237,8 @@ Module modRaw
             frmMain.PaintRAW()
             Return True
         Catch ex As Exception
-            Dim Result As MsgBoxResult
             LoadRaw = False
-            Result = MsgBox("An error occured while reading the file!", MsgBoxStyle.Exclamation)
+            MsgBox("An error occured while reading the file!", MsgBoxStyle.Exclamation)
             Exit Function
         Finally
             FileClose(1)
@@ -254,8 +251,7 @@ Module modRaw
             ' False overwrites an existing file instead of appending.
             My.Computer.FileSystem.WriteAllBytes(Filename, Image, False)
         Catch ex As Exception
-            Dim Result As MsgBoxResult
-            Result = MsgBox("Error saving raw file!", MsgBoxStyle.Exclamation)
+            MsgBox("Error saving raw file!", MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
     End Sub
