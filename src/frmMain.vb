@@ -165,13 +165,12 @@ Public Class frmMain
         Dim col As Byte
 
         ' Draw the image
-        For x = 0 To bmp.Height - 1
-            For y = 0 To bmp.Width - 1
+        For y = 0 To bmp.Height - 1
+            For x = 0 To bmp.Width - 1
                 ' Row-major index. With a width of 256, row 2, column 5 reads byte 2 * 256 + 5 =
                 ' 517.
-                col = Image(x * bmp.Width + y)
-                ' SetPixel takes column then row, which is why y comes first here.
-                bmp.SetPixel(y, x, Color.FromArgb(Palette(col).Red, Palette(col).Green, Palette(col).Blue))
+                col = Image(y * bmp.Width + x)
+                bmp.SetPixel(x, y, Color.FromArgb(Palette(col).Red, Palette(col).Green, Palette(col).Blue))
             Next
         Next
 
