@@ -54,8 +54,7 @@ Public Class frmRawType
 
 #Region "Raw Variable Creation"
     Private Sub lstPredefined_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstPredefined.SelectedIndexChanged
-        Dim ind As Integer = lstPredefined.SelectedIndex
-        RawTy = PList.Item(ind)
+        RawTy = PList.Item(lstPredefined.SelectedIndex)
         SelectType(RawTy)
     End Sub
 
